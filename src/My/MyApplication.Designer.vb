@@ -5,6 +5,10 @@ Option Explicit On
 Namespace My
     
     Partial Friend Class MyApplication
-        
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.DesignVault.MainForm
+        End Sub
     End Class
 End Namespace
