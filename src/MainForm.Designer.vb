@@ -50,6 +50,7 @@ Partial Class MainForm
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, Windows.Forms.AnchorStyles)
         Me.m_vaultFileListBox.ContextMenuStrip = Me.contextMenuStrip1
+        Me.m_vaultFileListBox.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
         Me.m_vaultFileListBox.Location = New System.Drawing.Point(241, 33)
         Me.m_vaultFileListBox.Name = "m_vaultFileListBox"
         Me.m_vaultFileListBox.Size = New System.Drawing.Size(232, 277)

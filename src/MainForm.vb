@@ -73,15 +73,9 @@ Public Class MainForm
 
                 For Each file As Autodesk.Connectivity.WebServices.File In files
 
+                    ' Each entry is drawn in its own colour by m_vaultFileListBox_DrawItem: red for
+                    ' a checked-out file, black for the others.
                     m_vaultFileListBox.Items.Add(New ListBoxFileItem(file))
-                    ' ForeColor belongs to the whole list box, so after the loop it follows the
-                    ' check-out state of the last file listed.
-                    If file.CheckedOut = True Then
-                        m_vaultFileListBox.ForeColor = Color.Red
-                    Else
-                        m_vaultFileListBox.ForeColor = Color.Black
-
-                    End If
 
                 Next file
 
@@ -375,8 +369,8 @@ Public Class MainForm
     End Function
 
     ''' <summary>
-    ''' The local copy is read before the comment dialog and outside the Try, so a missing file is
-    ''' not caught by the handler below.
+    ''' The local copy is read before the comment dialog, inside the Try, so a missing file shows the
+    ''' handler's message below.
     ''' </summary>
     Private Sub OrCADCheckin()
         Dim mydir As String = workingdirectory & "\"
@@ -390,9 +384,9 @@ Public Class MainForm
 
 
         Dim outFile As String = mydir & vaultFile.Name
-        Dim myBytes As Byte() = System.IO.File.ReadAllBytes(outFile)
 
         Try
+            Dim myBytes As Byte() = System.IO.File.ReadAllBytes(outFile)
 
             Dim myForm2 As New CheckinComment
             myForm2.ShowDialog()
@@ -442,6 +436,14 @@ Public Class MainForm
 
     Private Sub m_vaultFolderTree_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles m_vaultFolderTree.AfterSelect
         UpdateVaultFileListBox()
+    End Sub
+
+    Private Sub m_vaultFileListBox_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles m_vaultFileListBox.DrawItem
+        If e.Index < 0 Then Return
+        Dim fileItem As ListBoxFileItem = TryCast(m_vaultFileListBox.Items(e.Index), ListBoxFileItem)
+        Dim foreColor As Color = If(fileItem IsNot Nothing AndAlso fileItem.File.CheckedOut, Color.Red, e.ForeColor)
+        e.DrawBackground()
+        TextRenderer.DrawText(e.Graphics, m_vaultFileListBox.Items(e.Index).ToString(), e.Font, e.Bounds, foreColor, TextFormatFlags.Left)
     End Sub
 
     Private Sub m_vaultFileListBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_vaultFileListBox.SelectedIndexChanged
