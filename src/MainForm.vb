@@ -160,10 +160,11 @@ Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Needs a folder node selected and a file entry selected in the list; neither is checked for
-    ''' Nothing here. The file is written to the working folder under its vault name.
+    ''' Does nothing unless a file entry is selected in the list, which also means a folder node is
+    ''' selected. The file is written to the working folder under its vault name.
     ''' </summary>
     Private Sub OrCADCheckout()
+        If m_vaultFileListBox.SelectedIndex < 0 Then Return
         Dim b_myBytes As Byte()
         Dim mydir As String = workingdirectory & "\"
         Dim myfile As String
@@ -234,9 +235,9 @@ Public Class MainForm
                 End If
 
             Catch ex As Exception
-                ' A failed check-out only shows this message; the property lookups and the script
-                ' below still run.
+                ' A failed check-out stops here, so no lookups or script run on a missing or stale copy.
                 MsgBox("Error: Unable to Complete")
+                Return
             End Try
 
             ' A skip flag of 1 sends the placeholder Not_Used instead of a property value.
@@ -369,10 +370,11 @@ Public Class MainForm
     End Function
 
     ''' <summary>
-    ''' The local copy is read before the comment dialog, inside the Try, so a missing file shows the
-    ''' handler's message below.
+    ''' Does nothing unless a file entry is selected. The local copy is read before the comment
+    ''' dialog, inside the Try, so a missing file shows the handler's message below.
     ''' </summary>
     Private Sub OrCADCheckin()
+        If m_vaultFileListBox.SelectedIndex < 0 Then Return
         Dim mydir As String = workingdirectory & "\"
         Dim dt As DateTime = Now()
 

@@ -160,11 +160,11 @@ Public Class Titleblockconfig
         End If
     End Sub
     ''' <summary>
-    ''' Returns 1 when field 1 is set to "(Don't Use)" and 0 otherwise. Setup2 to Setup5 do the same
+    ''' Returns 1 when field 1 is set to "(Don't Use)" or has nothing selected, and 0 otherwise. Setup2 to Setup5 do the same
     ''' for fields 2 to 5.
     ''' </summary>
     Public Function Setup1() As Integer
-        If ComboBox6.SelectedItem.ToString = "(Don't Use)" Then
+        If If(ComboBox6.SelectedItem, "(Don't Use)").ToString = "(Don't Use)" Then
             Return 1
         Else
             Return 0
@@ -172,7 +172,7 @@ Public Class Titleblockconfig
 
     End Function
     Public Function Setup2() As Integer
-        If ComboBox7.SelectedItem.ToString = "(Don't Use)" Then
+        If If(ComboBox7.SelectedItem, "(Don't Use)").ToString = "(Don't Use)" Then
             Return 1
         Else
             Return 0
@@ -180,7 +180,7 @@ Public Class Titleblockconfig
 
     End Function
     Public Function Setup3() As Integer
-        If ComboBox8.SelectedItem.ToString = "(Don't Use)" Then
+        If If(ComboBox8.SelectedItem, "(Don't Use)").ToString = "(Don't Use)" Then
             Return 1
         Else
             Return 0
@@ -188,7 +188,7 @@ Public Class Titleblockconfig
 
     End Function
     Public Function Setup4() As Integer
-        If ComboBox9.SelectedItem.ToString = "(Don't Use)" Then
+        If If(ComboBox9.SelectedItem, "(Don't Use)").ToString = "(Don't Use)" Then
             Return 1
         Else
             Return 0
@@ -196,7 +196,7 @@ Public Class Titleblockconfig
 
     End Function
     Public Function Setup5() As Integer
-        If ComboBox10.SelectedItem.ToString = "(Don't Use)" Then
+        If If(ComboBox10.SelectedItem, "(Don't Use)").ToString = "(Don't Use)" Then
             Return 1
         Else
             Return 0
@@ -222,11 +222,11 @@ Public Class Titleblockconfig
         Titlevariable3 = Nothing
         Titlevariable4 = Nothing
         Titlevariable5 = Nothing
-        Dim property1 As String = ComboBox6.SelectedItem.ToString
-        Dim property2 As String = ComboBox7.SelectedItem.ToString
-        Dim property3 As String = ComboBox8.SelectedItem.ToString
-        Dim property4 As String = ComboBox9.SelectedItem.ToString
-        Dim property5 As String = ComboBox10.SelectedItem.ToString
+        Dim property1 As String = If(ComboBox6.SelectedItem, "(Don't Use)").ToString
+        Dim property2 As String = If(ComboBox7.SelectedItem, "(Don't Use)").ToString
+        Dim property3 As String = If(ComboBox8.SelectedItem, "(Don't Use)").ToString
+        Dim property4 As String = If(ComboBox9.SelectedItem, "(Don't Use)").ToString
+        Dim property5 As String = If(ComboBox10.SelectedItem, "(Don't Use)").ToString
 
         ' The definitions are fetched again, so a property removed since the dialog opened saves
         ' as Nothing.

@@ -48,6 +48,7 @@ Public Class CheckOutAndInTests
 
     <Fact>
     Public Sub TitleBlockChoicesAreSavedSortedAndShownAgain()
+        Settings.saved_tb4 = New WS.PropDef With {.Id = 9, .DispName = "Gone"}
         Start()
         Dim offered As String() = Nothing
         Answer("Titleblockconfig", Sub(window)
@@ -60,7 +61,7 @@ Public Class CheckOutAndInTests
         Click("Tools", "TitleBlock Configuration")
 
         Assert.Equal({"Checked Out By", "Comment", "Folder Path", "Name", "Version", "(Don't Use)"}, offered)
-        Assert.Equal({"Name", Nothing, "Version"}, {Settings.saved_tb1, Settings.saved_tb2, Settings.saved_tb3}.Select(Function(p) p?.DispName))
+        Assert.Equal({"Name", Nothing, "Version", Nothing}, {Settings.saved_tb1, Settings.saved_tb2, Settings.saved_tb3, Settings.saved_tb4}.Select(Function(p) p?.DispName))
         Assert.Equal({0, 1, 0, 1, 1}, {Settings.tb1_skip, Settings.tb2_skip, Settings.tb3_skip, Settings.tb4_skip, Settings.tb5_skip})
 
         Dim shown As String() = Nothing
@@ -77,6 +78,7 @@ Public Class CheckOutAndInTests
     Public Sub CheckOutWritesTheFileIntoTheWorkingFolderAndMarksItAndCancelChangesNothing()
         Start()
         SelectFolder("Designs", "Amplifier")
+        Click("Tools", "Check Out")
         SelectFile("AMP.DSN")
 
         CheckOut(False)
@@ -133,6 +135,7 @@ Public Class CheckOutAndInTests
 
         CheckIn(False, "not this")
         SelectFolder("Designs", "Amplifier")
+        Click("Tools", "Check In")
         Assert.True(DrawnRed(0))
 
         SelectFile("AMP.DSN")
