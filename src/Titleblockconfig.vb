@@ -160,8 +160,8 @@ Public Class Titleblockconfig
         End If
     End Sub
     ''' <summary>
-    ''' Returns 1 when field 1 is set to "(Don't Use)" or has nothing selected, and 0 otherwise. Setup2 to Setup5 do the same
-    ''' for fields 2 to 5.
+    ''' Returns 1 when field 1 is set to "(Don't Use)" or has nothing selected, and 0 otherwise.
+    ''' Setup2 to Setup5 do the same for fields 2 to 5.
     ''' </summary>
     Public Function Setup1() As Integer
         If If(ComboBox6.SelectedItem, "(Don't Use)").ToString = "(Don't Use)" Then
