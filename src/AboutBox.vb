@@ -4,7 +4,7 @@ Public NotInheritable Class AboutBox
     ''' Overwrites the designer's placeholder texts with assembly attributes, so change those
     ''' attributes rather than the labels.
     ''' </summary>
-    Private Sub AboutBox1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AboutBox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
         Dim applicationTitle As String
         ' An empty Title attribute falls back to the assembly name without extension.
