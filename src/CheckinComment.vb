@@ -3,17 +3,15 @@ Public Class CheckinComment
     Dim flag As Integer = 0
 
     Public Function getcomment() As String
-        Dim s As String = comment_box.Text
-        Return s
+        Return comment_box.Text
     End Function
     ''' <summary>
     ''' Closes the form itself, then returns 5 only if Cancel was clicked; Ok or closing the window
     ''' leaves 0.
     ''' </summary>
     Public Function escaper() As Integer
-        Dim z As Integer = flag
         Me.Close()
-        Return z
+        Return flag
     End Function
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
@@ -28,7 +26,7 @@ Public Class CheckinComment
 
     End Sub
 
-    Private Sub RichTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comment_box.TextChanged
+    Private Sub comment_box_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comment_box.TextChanged
 
     End Sub
 
