@@ -3,23 +3,20 @@ Public Class CheckoutComment
     Dim flag As Integer = 0
     Private titlesync As Boolean = False
     Public Function getcomment() As String
-        Dim s As String = comment_box.Text
-        Return s
+        Return comment_box.Text
     End Function
     Public Function titleupdate() As Integer
         ' VB converts True to -1, not 1, so a checked TitleBlock Sync box gives -1 and an
         ' unchecked one gives 0.
-        Dim i As Integer = titlesync
-        Return i
+        Return titlesync
     End Function
     ''' <summary>
     ''' Closes the form itself, then returns 1 only if Ok was clicked; Cancel or closing the window
     ''' leaves 0.
     ''' </summary>
     Public Function escaper() As Integer
-        Dim z As Integer = flag
         Me.Close()
-        Return z
+        Return flag
     End Function
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         flag = 1

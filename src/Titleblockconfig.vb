@@ -207,8 +207,7 @@ Public Class Titleblockconfig
     ''' Returns 1 only after Ok has been clicked. Cancel or closing the window leaves it at 0.
     ''' </summary>
     Public Function escaper() As Integer
-        Dim skip As Integer = flag
-        Return skip
+        Return flag
     End Function
 
 
